@@ -133,7 +133,7 @@ Public Class LicenseKey2
                     Dim TimeLimit As String
                     TimeLimit = GetParameterFromFtp(KeyNameTimeExp)
                     If TimeLimit <> "" Then
-                        If (DateDiff(DateInterval.Day, Now, TimeLimit)) <= 0 Then
+                        If (DateDiff(DateInterval.Day, Now, CDate(TimeLimit))) <= 0 Then
                             PrepareThisPC = MachineStatus.Expired
                         Else
                             PrepareThisPC = MachineStatus.RegisteredOK
@@ -314,7 +314,7 @@ Public Class LicenseKey2
 
                 Dim step_num As Integer = 0
                 For day As Integer = 0 To MaxStep
-                    CheckDate = Microsoft.VisualBasic.DateAdd(Microsoft.VisualBasic.DateInterval.Day, day, StringWorker.GetDTString(Now))
+                    CheckDate = Microsoft.VisualBasic.DateAdd(Microsoft.VisualBasic.DateInterval.Day, day, CDate(StringWorker.GetDTString(Now)))
 
                     ReadedStringFromRegistry = StringWorker.GetDTString(CheckDate)
 

@@ -59,7 +59,7 @@ Public Class MAIN
         ' DirectoryInfo resolves "asdf" against the current working directory, so its Parent is
         ' that directory, and the logo path follows the working directory rather than the
         ' executable's folder.
-        Dim ooo As String = dirTest.Parent.FullName & "\SSDX\logo.html"
+        Dim ooo As String = dirTest.Parent.FullName & "/SSDX/logo.html"
         WebBrowser2.Navigate(ooo)
 
 

@@ -202,7 +202,7 @@ Public Class txtDBSuperClass_Flat
             Dim uFileName As String = GetFileName(Id)
             Dim ds As String = Now.ToString
 
-            Dim db As New txtDB(DirName + "\" + uFileName)
+            Dim db As New txtDB(DirName + "/" + uFileName)
             With db
                 .CreateParameter("ID")
                 .UpdateParameter("ID", Id)
@@ -258,7 +258,7 @@ Public Class txtDBSuperClass_Flat
         dir = Nothing
         Dim fCount As Integer = 0
         For Each uFileName In files
-            Dim db As New txtDB(DirName + "\" + uFileName)
+            Dim db As New txtDB(DirName + "/" + uFileName)
 
             Dim reData(CountOfSystemColumns + Columns.Length) As String
 
@@ -304,7 +304,7 @@ Public Class txtDBSuperClass_Flat
                 Dim uFileName As String = GetFileName(uId)
 
                 Dim dir As New DirWorker
-                dir.DeleteFile(DirName + "\" + uFileName)
+                dir.DeleteFile(DirName + "/" + uFileName)
                 ' The remaining rows keep their ORD values; nothing is renumbered here.
                 ReloadList()
                 dir = Nothing
@@ -327,7 +327,7 @@ Public Class txtDBSuperClass_Flat
                     Dim uFileName As String = GetFileName(uId)
 
                     Dim dir As New DirWorker
-                    Dim db As New txtDB(DirName + "\" + uFileName)
+                    Dim db As New txtDB(DirName + "/" + uFileName)
 
                     ' Created first so that a field not yet in the file can still be written.
                     db.CreateParameter(ParamName)
@@ -356,7 +356,7 @@ Public Class txtDBSuperClass_Flat
 
             Dim uFileName As String = GetFileName(uId)
 
-            Dim db As New txtDB(DirName + "\" + uFileName)
+            Dim db As New txtDB(DirName + "/" + uFileName)
             db.UpdateParameter("ORD", uOrd)
 
             db = Nothing
