@@ -341,6 +341,12 @@ Public Class MAIN
         ConfirmDialog.Show()
     End Sub
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
+        If SightsListInterface.SelectedIndex = -1 Then
+            Exit Sub
+        End If
+
+        QUERIES.ReloadList()
+        QUERIES.SelectFirstRow()
     End Sub
     Private Sub QueriesListInterface_SelectedIndexChanged(sender As Object, e As EventArgs) Handles QueriesListInterface.SelectedIndexChanged
         StringQueryNameTXT.Text = QUERIES.GetParameter("NAME")
