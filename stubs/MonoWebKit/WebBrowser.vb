@@ -1,7 +1,8 @@
 ' STAND-IN, not a browser engine: Mono's WinForms WebBrowser takes this class when MONO_BROWSER_ENGINE=webkit and
 ' mono-webkit.dll lies beside the program. It renders nothing. Navigation.Go loads a page synchronously (about:blank,
-' http(s) through WebClient and the default proxy, or a local file) and raises LoadStarted and LoadFinished; the
-' document gives the loaded text as DocumentElement.OuterHTML and Body.InnerHTML. Members no caller uses do nothing.
+' http(s) through WebClient and the default proxy, or a local file; a page that can't be had is empty) and raises
+' LoadStarted and LoadFinished; the document gives the loaded text as DocumentElement.OuterHTML and Body.InnerHTML.
+' Members no caller uses do nothing.
 Namespace Mono.WebKit
     ''' <summary>
     ''' What Mono's Manager creates by name. IWebBrowser has an event whose delegate returns a value, which Visual Basic
@@ -96,7 +97,7 @@ Namespace Mono.WebKit
                 End Using
             Else
                 Dim file = Path.GetFullPath(address.Replace("\"c, "/"c))
-                html = IO.File.ReadAllText(file, Encoding.UTF8)
+                If IO.File.Exists(file) Then html = IO.File.ReadAllText(file, Encoding.UTF8)
                 uri = New Uri(file).AbsoluteUri
             End If
             Dim started As New LoadStartedEventArgs(uri, "")

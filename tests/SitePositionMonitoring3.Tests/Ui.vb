@@ -4,11 +4,12 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test as the program runs: on an STA thread of its own, with the program's default form instances (they
+''' Runs a test as the program runs: with the browser engine stand-in, on an STA thread of its own, with the program's default form instances (they
 ''' are kept per thread) and a fresh temporary working folder, since the program keeps its data relative to it.
 ''' </summary>
 Module Ui
     Sub Run(body As Action)
+        Environment.SetEnvironmentVariable("MONO_BROWSER_ENGINE", "webkit")
         Dim folder = Path.Combine(Path.GetTempPath(), "spm3-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim before = Environment.CurrentDirectory
