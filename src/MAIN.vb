@@ -194,11 +194,14 @@ Public Class MAIN
     End Sub
 #Region "Progrees bar"
     Public Sub ShowProgressBar()
+        LoadingForm.ShowProgressBar()
     End Sub
 
     Public Sub HideProgressBar()
+        LoadingForm.HideProgressBar()
     End Sub
     Public Sub PumpProgressBar(Optional txt As String = "")
+        LoadingForm.PumpProgressBar(txt)
     End Sub
 
 
