@@ -4,8 +4,9 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test as the program runs: with the browser engine stand-in, on an STA thread of its own, with the program's default form instances (they
-''' are kept per thread) and a fresh temporary working folder, since the program keeps its data relative to it.
+''' Runs a test as the program runs: with the browser engine stand-in, on an STA thread of its own, with the program's
+''' default form instances (they are kept per thread) and a fresh temporary working folder, since the program keeps its
+''' data relative to it.
 ''' </summary>
 Module Ui
     Sub Run(body As Action)
@@ -31,6 +32,7 @@ Module Ui
         thread.Start()
         thread.Join()
         Environment.CurrentDirectory = before
+        Directory.Delete(folder, True)
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
