@@ -9,8 +9,8 @@ Class DirWorker
         For Each FI As System.IO.FileInfo In FIA
             Dim FileName As String = FI.FullName
             ' Strips the folder path and its separator, e.g. "C:\data" (7 characters) turns
-            ' "C:\data\a.txt" into "a.txt".
-            Dim L As Integer = DI.FullName.Length + 1
+            ' "C:\data\a.txt" into "a.txt". A trailing separator of the folder is not counted twice.
+            Dim L As Integer = DI.FullName.TrimEnd(System.IO.Path.DirectorySeparatorChar, System.IO.Path.AltDirectorySeparatorChar).Length + 1
             Dim FN As String = FileName.Substring(L)
             FL.Add(FN)
         Next
@@ -59,8 +59,7 @@ Class DirWorker
             Dim DI = New System.IO.DirectoryInfo(DirName)
             If DI.Exists Then
                 System.IO.Directory.Delete(DirName, True)
-                CreateDir(DirName)
-                TruncateDir = Stat.SUCCESS
+                If CreateDir(DirName) = Stat.SUCCESS Then TruncateDir = Stat.SUCCESS
             End If
             DI = Nothing
         Catch ex As Exception

@@ -87,7 +87,7 @@ Public Class ListOfTWorker_Flat
                     index = 0
                     For k = 0 To lst.Count - 1
                         ' Strict > keeps the earliest row on equal keys. A non-numeric key makes
-                        ' CInt fail, which returns Nothing.
+                        ' CInt fail before any row is removed, which returns the rows unsorted.
                         If CInt(NewLine(ColNum)) > CInt(lst(k)(ColNum)) Then
                             NewLine = lst(k)
                             index = k
@@ -103,7 +103,7 @@ Public Class ListOfTWorker_Flat
                 ReturnedData = FinalData
             End If
         Catch ex As Exception
-            ReturnedData = Nothing
+            ReturnedData = lst
         End Try
         Return ReturnedData
     End Function
@@ -118,16 +118,16 @@ Public Class ListOfTWorker_Flat
 
     'Checked all items in List
     Public Shared Sub CheckAllInList(ListInterface As Object, List As Object, CheckedColIndex As Integer, uCheck As CheckStatus)
-        ' Column 3 of every row is set. List must have at least as many rows as the control has
-        ' items.
+        ' Column CheckedColIndex of every row is set. List must have at least as many rows as the
+        ' control has items.
         If (uCheck = CheckStatus.Uncheck) Then
             For i As Integer = 0 To ListInterface.Items.Count - 1
-                List(i)(3) = "Unchecked"
+                List(i)(CheckedColIndex) = "Unchecked"
                 ListInterface.SetItemChecked(i, False)
             Next
         ElseIf (uCheck = CheckStatus.Check) Then
             For i As Integer = 0 To ListInterface.Items.Count - 1
-                List(i)(3) = "Checked"
+                List(i)(CheckedColIndex) = "Checked"
                 ListInterface.SetItemChecked(i, True)
             Next
         End If

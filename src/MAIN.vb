@@ -687,7 +687,10 @@ Public Class MAIN
         Catch ex As Exception
             If AutoSearcherNeedToWork = False Then ToolStripButton17.Enabled = False
 
-            WebBrowser1.Dispose()
+            ' The page stops loading and this query's run ends; the browser stays for the next one.
+            ExecutorTNeedWork = False
+            BrowserLoaderNeedWork = False
+            WebBrowser1.Stop()
             toLog("xError YandexCheckDirect")
 
         End Try

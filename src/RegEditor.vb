@@ -66,7 +66,7 @@ Public Class RegEditor
             If (KeyPath <> "") Then
                 ' Writing under LocalMachine normally needs administrator rights, and without them
                 ' Error is returned.
-                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(KeyPath)
+                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(KeyPath).Close()
                 res = stat.Success
             End If
         Catch ex As Exception
@@ -84,6 +84,7 @@ Public Class RegEditor
             Dim fr As Microsoft.Win32.RegistryKey
             fr = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(KeyPath, True)
             fr.SetValue(KeyName, Value)
+            fr.Close()
             res = stat.Success
         Catch ex As Exception
         End Try
@@ -97,9 +98,10 @@ Public Class RegEditor
         res = ""
         Try
             Dim fr As Microsoft.Win32.RegistryKey
-            ' The key is opened for writing, so without write access the result is "".
-            fr = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(KeyPath, True)
+            ' The key is opened for reading only, so no write access is needed.
+            fr = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(KeyPath, False)
             res = CStr(fr.GetValue(KeyName))
+            fr.Close()
 
         Catch ex As Exception
         End Try

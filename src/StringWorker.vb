@@ -182,11 +182,12 @@ Public Class StringWorker
 
     Public Shared Function GetFullDateInString_YYYYMMDDHHMMSSmmm(Optional ByVal separator As String = "") As String
         ' Each part reads Now on its own, so the parts can come from different ticks. A four-digit
-        ' year gives 17 digits, with month 3 as "03" and millisecond 5 as "005".
-        Return Now.Year.ToString & StaticLenChar(Now.Month.ToString, 2) & _
-               StaticLenChar(Now.Day.ToString, 2) & StaticLenChar(Now.Hour.ToString, 2) & _
-               StaticLenChar(Now.Minute.ToString, 2) & _
-               StaticLenChar(Now.Second.ToString, 2) & StaticLenChar(Now.Millisecond.ToString, 3)
+        ' year gives 17 digits, with month 3 as "03" and millisecond 5 as "005", and separator
+        ' goes between the parts.
+        Return Now.Year.ToString & separator & StaticLenChar(Now.Month.ToString, 2) & separator & _
+               StaticLenChar(Now.Day.ToString, 2) & separator & StaticLenChar(Now.Hour.ToString, 2) & separator & _
+               StaticLenChar(Now.Minute.ToString, 2) & separator & _
+               StaticLenChar(Now.Second.ToString, 2) & separator & StaticLenChar(Now.Millisecond.ToString, 3)
     End Function
 
     Public Shared Function GetDTString(ByVal dt As DateTime) As String
@@ -194,13 +195,14 @@ Public Class StringWorker
         Return dt.Year.ToString & "." & StaticLenChar(dt.Month.ToString, 2) & "." & StaticLenChar(dt.Day.ToString, 2)
     End Function
 
+    Private Shared rnd As New Random
+
     Public Shared Function GetNewId(Optional ByVal Lenght As Integer = 10) As String
         Dim res As String = ""
         Dim i As Integer = 0
         Dim FromStr As String, x As Integer
-        ' A new Random is seeded from the system tick count, so calls within the same tick return
-        ' the same id. Next excludes its upper bound, so indexes 0-25 are picked.
-        Dim rnd As New Random
+        ' One shared Random serves every call, so calls within the same tick still differ. Next
+        ' excludes its upper bound, so indexes 0-25 are picked.
         FromStr = "abcdefghijklmnopqrstuvwxyz"
 
         While i < Lenght
@@ -293,10 +295,11 @@ Public Class StringWorker
                     If val.Contains(StartBrecket) Then
                         start_Y = (val.IndexOf(StartBrecket))
                         If Include Then Len_ = 0 Else Len_ = Len(StartBrecket)
-                        ' The end marker is its first occurrence in the whole string, so it must
-                        ' come after the start marker. "a[b]c" with "[" and "]" gives "b", or "[b"
+                        ' The end marker is its first occurrence after the start marker, and
+                        ' without one the rest is kept. "a[b]c" with "[" and "]" gives "b", or "[b"
                         ' with Include.
-                        end_ = (val.IndexOf(EndBrecket))
+                        end_ = (val.IndexOf(EndBrecket, start_Y + Len(StartBrecket)))
+                        If end_ = -1 Then end_ = Len(val)
                         val = val.Substring(start_Y + Len_, end_ - (start_Y + Len_))
                     End If
                 End If

@@ -202,6 +202,7 @@ Public Class txtDBSuperClass_Flat
             Dim uFileName As String = GetFileName(Id)
             Dim ds As String = Now.ToString
 
+            RefreshOrders()
             Dim db As New txtDB(DirName + "/" + uFileName)
             With db
                 .CreateParameter("ID")
@@ -211,8 +212,9 @@ Public Class txtDBSuperClass_Flat
                 .CreateParameter("DESCRIPTION")
                 .UpdateParameter("DESCRIPTION", "-")
                 .CreateParameter("ORD")
-                ' ORD is the current item count, for example 4 rows give ORD "4", so the new
-                ' row sorts last and SelectLastRow selects it.
+                ' ORD is the current item count, for example 4 rows give ORD "4". The rows
+                ' were saved above as 0..3 even after a deletion, so the new row sorts last and
+                ' SelectLastRow selects it.
                 .UpdateParameter("ORD", ListInterface.Items.Count.ToString)
                 .CreateParameter("CREATED_DT")
                 .UpdateParameter("CREATED_DT", ds)
@@ -238,7 +240,7 @@ Public Class txtDBSuperClass_Flat
             ListInterface.Items.Add(uName)
             SelectLastRow()
         Catch ex As Exception
-
+            MsgBox("CreateNewRow Exception")
         End Try
 
         NeedToResond = True

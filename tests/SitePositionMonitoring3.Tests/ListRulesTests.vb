@@ -37,13 +37,23 @@ Public Class ListRulesTests
     Sub ReSortingRenumbersAndKeepsTheEarlierRowOnEqualKeys()
         Assert.Equal({"id1=0", "id2=1", "id0=2", "id3=3"}, Ids(ListOfTWorker_Flat.ReSortingList(Rows("7", "2", "2", "9"), 1)))
         Assert.Empty(ListOfTWorker_Flat.ReSortingList(New List(Of String()), 1))
-        Assert.Null(ListOfTWorker_Flat.ReSortingList(Rows("1", "x"), 1))
+        Assert.Equal({"id0=1", "id1=x"}, Ids(ListOfTWorker_Flat.ReSortingList(Rows("1", "x"), 1)))
     End Sub
 
     <Fact>
     Sub ChangeRowPlaceSwapsKeysAndOutOfRangeGivesNothing()
         Assert.Equal({"id1=0", "id0=1", "id2=2"}, Ids(ListOfTWorker_Flat.ChangeRowPlaceInList(Rows("0", "1", "2"), 0, 1, 1)))
         Assert.Null(ListOfTWorker_Flat.ChangeRowPlaceInList(Rows("0", "1"), 0, 5, 1))
+    End Sub
+
+    <Fact>
+    Sub CheckAllMarksTheGivenColumnAndTheItems()
+        Dim box As New CheckedListBox
+        box.Items.AddRange({"a", "b"})
+        Dim list = Rows("0", "1")
+        ListOfTWorker_Flat.CheckAllInList(box, list, 0, ListOfTWorker_Flat.CheckStatus.Check)
+        Assert.Equal({"Checked=0", "Checked=1"}, Ids(list))
+        Assert.Equal(2, box.CheckedItems.Count)
     End Sub
 
     <Fact>
@@ -59,6 +69,7 @@ Public Class ListRulesTests
                 File.WriteAllText("d/a.ini", "")
                 File.WriteAllText("d/b.ini", "")
                 Assert.Equal({"a.ini", "b.ini"}, New DirWorker().GetFileNames("d").OrderBy(Function(n) n))
+                Assert.Equal({"a.ini", "b.ini"}, New DirWorker().GetFileNames("d/").OrderBy(Function(n) n))
                 Assert.Empty(New DirWorker().GetFileNames("new"))
                 Assert.True(Directory.Exists("new"))
             End Sub)
@@ -72,6 +83,8 @@ Public Class ListRulesTests
         Assert.Equal("[c]d", StringWorker.Cut("ab[c]d", "[", "", True))
         Assert.Equal("c", StringWorker.Cut("ab[c]d", "[", "]"))
         Assert.Equal("[c", StringWorker.Cut("ab[c]d", "[", "]", True))
+        Assert.Equal("c", StringWorker.Cut("]b[c]d", "[", "]"))
+        Assert.Equal("cd", StringWorker.Cut("ab[cd", "[", "]"))
         Assert.Equal("ab[c", StringWorker.Cut("ab[c]d", "", "]"))
         Assert.Equal("abc", StringWorker.Cut("abc", "", "]"))
     End Sub

@@ -52,8 +52,17 @@ Public Class PositionTests
     <Fact>
     Sub SingleCheckFindsTheSiteOnTheFirstAndOnALaterPage()
         WithEngine("", Sub()
+                           Dim main = Open("Search results", "shoes")
+                           Check(main)
+                           Dim until = Date.Now.AddSeconds(2)
+                           WaitUntil(Function() Date.Now > until)
+                           Assert.Equal("1", main.PageNmber.Text)
+                           Assert.Equal("", Stored(main, 0, "PreviousPosition"))
+
                            Dim started = Date.Now.AddSeconds(-1)
-                           Dim main = Open("shop.example", "shoes")
+                           main.TabControl1.SelectedTab = main.TabPage1
+                           main.STName.Text = "shop.example"
+                           main.QueriesListInterface.SelectedIndex = 0
                            Check(main)
                            Assert.Equal("3", main.Position.Text)
                            Assert.Equal("3", Stored(main, 0, "PreviousPosition"))

@@ -58,6 +58,12 @@ Public Class SitesTests
                 main.ToolStripButton4.PerformClick()
                 Assert.Equal({"file_0", "file_1", "file_2"}, list.Items.Cast(Of String)())
                 Assert.Equal("2", Field("SSDX/Sights/file_2.ini", "ORD"))
+
+                WriteRow("SSDX/Sights/file_1.ini", "ORD", "")
+                main.ToolStripButton3.PerformClick()
+                list.SelectedIndex = 1
+                main.ToolStripButton5.PerformClick()
+                Assert.Equal({"file_0", "file_1", "file_2"}, list.Items.Cast(Of String)().OrderBy(Function(n) n))
             End Sub)
     End Sub
 
@@ -88,6 +94,17 @@ Public Class SitesTests
                 Forms.ConfirmDialog.OK_Button.PerformClick()
                 Assert.False(File.Exists("SSDX/Sights/file_0.ini"))
                 Assert.Equal(0, main.SightsListInterface.Items.Count)
+
+                For i = 1 To 3
+                    main.ToolStripButton1.PerformClick()
+                Next
+                main.SightsListInterface.SelectedIndex = 1
+                main.ToolStripButton2.PerformClick()
+                Forms.ConfirmDialog.OK_Button.PerformClick()
+                main.ToolStripButton1.PerformClick()
+                Assert.Equal({"file_1", "file_3", "file_4"}, main.SightsListInterface.Items.Cast(Of String)())
+                Assert.Equal("1", Field("SSDX/Sights/file_3.ini", "ORD"))
+                Assert.Equal("2", Field("SSDX/Sights/file_4.ini", "ORD"))
             End Sub)
     End Sub
 
