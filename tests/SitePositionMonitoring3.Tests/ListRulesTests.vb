@@ -48,12 +48,14 @@ Public Class ListRulesTests
 
     <Fact>
     Sub CheckAllMarksTheGivenColumnAndTheItems()
-        Dim box As New CheckedListBox
-        box.Items.AddRange({"a", "b"})
-        Dim list = Rows("0", "1")
-        ListOfTWorker_Flat.CheckAllInList(box, list, 0, ListOfTWorker_Flat.CheckStatus.Check)
-        Assert.Equal({"Checked=0", "Checked=1"}, Ids(list))
-        Assert.Equal(2, box.CheckedItems.Count)
+        Run(Sub()
+                Dim box As New CheckedListBox
+                box.Items.AddRange({"a", "b"})
+                Dim list = Rows("0", "1")
+                ListOfTWorker_Flat.CheckAllInList(box, list, 0, ListOfTWorker_Flat.CheckStatus.Check)
+                Assert.Equal({"Checked=0", "Checked=1"}, Ids(list))
+                Assert.Equal(2, box.CheckedItems.Count)
+            End Sub)
     End Sub
 
     <Fact>

@@ -9,6 +9,16 @@ Imports System.Threading
 ''' data relative to it.
 ''' </summary>
 Module Ui
+    ''' <summary>
+    ''' GDI+ opens and closes a display connection when it starts, and Xvfb now and then resets a connection made right
+    ''' after that one, which leaves WinForms without a display for the whole run: GDI+ starts first, WinForms a moment later.
+    ''' </summary>
+    Sub New()
+        Using image As New Drawing.Bitmap(1, 1)
+        End Using
+        Thread.Sleep(500)
+    End Sub
+
     Sub Run(body As Action)
         Environment.SetEnvironmentVariable("MONO_BROWSER_ENGINE", "webkit")
         Dim folder = Path.Combine(Path.GetTempPath(), "spm3-" & Guid.NewGuid().ToString("N"))
