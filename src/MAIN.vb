@@ -43,7 +43,7 @@ Public Class MAIN
 #End Region
 
 #Region "Automatization"
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub MAIN_Load(sender As Object, e As EventArgs) Handles Me.Load
 
 
 
@@ -946,16 +946,16 @@ Public Class MAIN
     End Sub
 
     ''' <summary>
-    ''' Wired to Click, not TextChanged: clicking the box clears the placeholder or success text.
+    ''' Clicking the box clears the placeholder or success text.
     ''' </summary>
-    Private Sub BackConnectText_TextChanged(sender As Object, e As EventArgs) Handles BackConnectText.Click
+    Private Sub BackConnectText_Click(sender As Object, e As EventArgs) Handles BackConnectText.Click
         If BackConnectText.Text = "Ваше сообщение успешно отправлено." Or BackConnectText.Text = "Напишите сообщение здесь." Then
             BackConnectText.Text = ""
         End If
     End Sub
 #End Region
 
-    Private Sub BackConnectText_TextChanged_1(sender As Object, e As EventArgs) Handles BackConnectText.TextChanged
+    Private Sub BackConnectText_TextChanged(sender As Object, e As EventArgs) Handles BackConnectText.TextChanged
 
     End Sub
 #End Region
