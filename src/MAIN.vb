@@ -59,8 +59,8 @@ Public Class MAIN
         ' DirectoryInfo resolves "asdf" against the current working directory, so its Parent is
         ' that directory, and the logo path follows the working directory rather than the
         ' executable's folder.
-        Dim ooo As String = dirTest.Parent.FullName & "/SSDX/logo.html"
-        WebBrowser2.Navigate(ooo)
+        Dim logoPath As String = dirTest.Parent.FullName & "/SSDX/logo.html"
+        WebBrowser2.Navigate(logoPath)
 
 
         InitBackContact()
@@ -104,12 +104,12 @@ Public Class MAIN
 
         Dim rString As String = ""
 
-        Dim fa As New txtDB("SSDX/parameters.ini")
-        fa.CreateParameter(PropertyName)
+        Dim stg As New txtDB("SSDX/parameters.ini")
+        stg.CreateParameter(PropertyName)
 
-        rString = fa.GetParameter(PropertyName)
+        rString = stg.GetParameter(PropertyName)
 
-        fa = Nothing
+        stg = Nothing
 
         TriggerVal = True
 
@@ -460,9 +460,9 @@ Public Class MAIN
 #End Region
 
     Sub toLog(txt As String)
-        Dim LWgod As New LogWriter("", "SSD/LOGS")
-        LWgod.Write(txt)
-        LWgod = Nothing
+        Dim writer As New LogWriter("", "SSD/LOGS")
+        writer.Write(txt)
+        writer = Nothing
     End Sub
 
 #Region "Executor"
@@ -858,8 +858,8 @@ Public Class MAIN
             Catch ex As Exception
             End Try
 
-            Dim dwer As New DirWorker
-            If dwer.DeleteFile("SSDX/" + GID + "NOTES") = DirWorker.Stat.SUCCESS Then
+            Dim dir As New DirWorker
+            If dir.DeleteFile("SSDX/" + GID + "NOTES") = DirWorker.Stat.SUCCESS Then
             End If
         Catch ex As Exception
         End Try

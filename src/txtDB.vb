@@ -62,10 +62,10 @@ Class txtDB
                 ' A new file gets one empty line first so that OpenConnection below finds it
                 ' existing.
                 If Not CurFile.Exists Then
-                    Dim writer001 As New StreamWriter(FilePath, True, Encoding.UTF8)
-                    writer001.WriteLine("")
-                    writer001.Close()
-                    writer001 = Nothing
+                    Dim writer As New StreamWriter(FilePath, True, Encoding.UTF8)
+                    writer.WriteLine("")
+                    writer.Close()
+                    writer = Nothing
                 End If
                 CurFile = Nothing
                 If OpenConnection() = Stat.SUCCESS Then
@@ -82,10 +82,10 @@ Class txtDB
 
                         Dim m1 As String = LeftBracketS + Name + LeftBracketE
                         Dim m2 As String = RightBracketS + Name + RightBracketE
-                        Dim writer001 As New StreamWriter(FilePath, True, Encoding.UTF8)
-                        writer001.WriteLine(m1 + m2)
-                        writer001.Close()
-                        writer001 = Nothing
+                        Dim writer As New StreamWriter(FilePath, True, Encoding.UTF8)
+                        writer.WriteLine(m1 + m2)
+                        writer.Close()
+                        writer = Nothing
                         CreateParameter = Stat.SUCCESS
                     End If
                 End If
