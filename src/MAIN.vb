@@ -526,7 +526,7 @@ Public Class MAIN
                     ' After ReadyState reports Complete, one more tick is waited before the body
                     ' is read. The designer leaves GoogleNeed disabled, so the branch below is the
                     ' one taken.
-                    If googleWaitCtr > 0 Then
+                    If googleWaitCtr > googleMaxWaitCtr Then
                         toLog("отдаём результат")
                         HTMLResult = WebBrowser1.Document.Body.InnerHtml
                         BrowserLoaderNeedWork = False
