@@ -18,10 +18,7 @@ Class DirWorker
     End Function
 
     Private Function GetFileList(ByVal dirInf As System.IO.DirectoryInfo) As System.IO.FileInfo()
-        Dim lst = New List(Of System.IO.FileInfo)
-        lst.AddRange(dirInf.GetFiles())
-        Dim fileInfs As System.IO.FileInfo() = lst.ToArray()
-        Return fileInfs
+        Return dirInf.GetFiles()
     End Function
 
     Enum Stat

@@ -136,12 +136,10 @@ Public Class ListOfTWorker_Flat
 
     Public Shared Sub MoveRow(trend As TrendStatus, ByRef ListInterface As Object, ByRef List As Object)
         If (ListInterface.SelectedIndex <> -1) Then
-            Dim ListFinal As New List(Of String())
             Dim CheckedIndex
             Dim itemValue
 
             CheckedIndex = ListInterface.SelectedIndex
-            Dim flag As Boolean = False
             If trend = TrendStatus.DOWN Then
                 If ListInterface.SelectedIndex < (ListInterface.Items.Count - 1) Then
                     ' Column 3 is the sort column. At either edge no swap happens, but the items

@@ -23,10 +23,10 @@ Public Class LoadingForm
 
                 ' Empty text leaves the caption or label as it is.
                 If (txt <> "") Then
-                    .Text = txt.ToString
+                    .Text = txt
                 End If
                 If (ProcTxt <> "") Then
-                    .ProcessText.Text = ProcTxt.ToString
+                    .ProcessText.Text = ProcTxt
                 End If
                 .Refresh()
             End With

@@ -84,7 +84,7 @@ Public Class MAIN
         sSavedVal = GetUserProperty("KindSeek", KindSeekNeedToWork)
         ' Only the exact text "Checked" keeps the box ticked. An empty value on first run unticks
         ' it, although the designer ticks it by default.
-        If sSavedVal.ToString = "Checked" Then
+        If sSavedVal = "Checked" Then
             KindSeek.CheckState = CheckState.Checked
         Else
             KindSeek.CheckState = CheckState.Unchecked
@@ -315,7 +315,7 @@ Public Class MAIN
 #Region "Querries"
     Private Sub STName_TextChanged(sender As Object, e As EventArgs) Handles STName.TextChanged
         If NeedToRespond3 = True Then
-            SIGHTS.UpdateRow("NAME", STName.Text.ToString)
+            SIGHTS.UpdateRow("NAME", STName.Text)
             SIGHTS.ReloadList(True)
         End If
     End Sub
@@ -404,7 +404,7 @@ Public Class MAIN
         toLog("YandexCheckInitiator start")
 
         '*стартовая начальная страничка-----------------
-        curURL = "http://yandex.ru/yandsearch?text=" & Uri.EscapeDataString(StringQueryNameTXT.Text.ToString)
+        curURL = "http://yandex.ru/yandsearch?text=" & Uri.EscapeDataString(StringQueryNameTXT.Text)
 
         '*смотрим с того ли мы начинаем если начинаем... дай стера-----------------
 
@@ -604,7 +604,7 @@ Public Class MAIN
                     ' A position is at most three digits. Any longer text is treated as not found
                     ' on this page.
                     If HTMLResult.Length <= 3 Then
-                        Position.Text = HTMLResult.ToString
+                        Position.Text = HTMLResult
                         ExecutorTNeedWork = False
                         BrowserLoaderNeedWork = False
 
@@ -636,7 +636,7 @@ Public Class MAIN
                     End If
 
                     ' *стартовая начальная страничка-----------------
-                    curURL = "http://yandex.ru/yandsearch?text=" & Uri.EscapeDataString(StringQueryNameTXT.Text.ToString)
+                    curURL = "http://yandex.ru/yandsearch?text=" & Uri.EscapeDataString(StringQueryNameTXT.Text)
 
                     curPage = curPage + 1
 
@@ -726,7 +726,7 @@ Public Class MAIN
 #End Region
 #Region "Stop Start"
     Private Sub StringQueryNameTXT_TextChanged(sender As Object, e As EventArgs) Handles StringQueryNameTXT.TextChanged
-        QUERIES.UpdateRow("NAME", StringQueryNameTXT.Text.ToString)
+        QUERIES.UpdateRow("NAME", StringQueryNameTXT.Text)
         QUERIES.ReloadList(True)
     End Sub
 
@@ -831,11 +831,11 @@ Public Class MAIN
             Dim stg As New txtDB("SSDX/" + GID + "NOTES")
             stg.UpdateParameter("Отзывы", txt, True)
 
-            Dim MachineName As String = System.Environment.MachineName.ToString
+            Dim MachineName As String = System.Environment.MachineName
             Dim OSVersion As String = System.Environment.OSVersion.ToString
             Dim ProcessorCount As String = System.Environment.ProcessorCount.ToString
             Dim Version As String = System.Environment.Version.ToString
-            Dim UserName As String = System.Environment.UserName.ToString
+            Dim UserName As String = System.Environment.UserName
 
 
             stg.UpdateParameter("MachineName", MachineName, True)

@@ -48,7 +48,7 @@ Class txtDB
                 End If
             End If
         Catch ex As Exception
-            ErrorText = ex.Message.ToString
+            ErrorText = ex.Message
         End Try
     End Function
 
@@ -91,7 +91,7 @@ Class txtDB
                 End If
             End If
         Catch ex As Exception
-            ErrorText = ex.Message.ToString
+            ErrorText = ex.Message
         End Try
     End Function
 
@@ -109,7 +109,7 @@ Class txtDB
                 GetParameter = txt.Substring(txt.IndexOf(LeftBracketS + Name + LeftBracketE) + Len(LeftBracketS + Name + LeftBracketE), txt.IndexOf(RightBracketS + Name + RightBracketE) - txt.IndexOf(LeftBracketS + Name + LeftBracketE) - Len(LeftBracketS + Name + LeftBracketE))
             End If
         Catch ex As Exception
-            ErrorText = ex.Message.ToString
+            ErrorText = ex.Message
         End Try
     End Function
 
@@ -131,7 +131,7 @@ Class txtDB
                 End If
             End If
         Catch ex As Exception
-            ErrorText = ex.Message.ToString
+            ErrorText = ex.Message
         End Try
     End Function
 
@@ -145,7 +145,7 @@ Class txtDB
             If fls.Exists Then OpenConnection = Stat.SUCCESS
             fls = Nothing
         Catch ex As Exception
-            ErrorText = ex.Message.ToString
+            ErrorText = ex.Message
         End Try
     End Function
 
@@ -174,7 +174,6 @@ Public Class txtDBSuperClass_Flat
 #Region "GET/SET PROPERTIES"
     Public Property DirNamePP()
         Get
-            DirNamePP = DirName
             DirNamePP = DirName
             ' The generated id is not stored by the getter, so while DirName is empty each
             ' read returns a different value.
@@ -258,7 +257,6 @@ Public Class txtDBSuperClass_Flat
         Dim files() As String = dir.GetFileNames(DirName)
 
         dir = Nothing
-        Dim fCount As Integer = 0
         For Each uFileName In files
             Dim db As New txtDB(DirName + "/" + uFileName)
 
@@ -280,7 +278,6 @@ Public Class txtDBSuperClass_Flat
             List.Add(reData)
 
             db = Nothing
-            fCount += 1
         Next
 
 
@@ -300,7 +297,6 @@ Public Class txtDBSuperClass_Flat
             If ListInterface.SelectedIndex <> -1 Then
                 Dim idx As Integer = ListInterface.SelectedIndex
                 Dim uId As String = List(idx)(0)
-                Dim uName As String = List(idx)(1)
 
                 ' File names come from the ID, for example ID 12 gives file_12.ini.
                 Dim uFileName As String = GetFileName(uId)
@@ -324,11 +320,9 @@ Public Class txtDBSuperClass_Flat
                 If ListInterface.SelectedIndex <> -1 And NeedToResond Then
                     Dim idx As Integer = ListInterface.SelectedIndex
                     Dim uId As String = List(idx)(0)
-                    Dim uName As String = List(idx)(1)
 
                     Dim uFileName As String = GetFileName(uId)
 
-                    Dim dir As New DirWorker
                     Dim db As New txtDB(DirName + "/" + uFileName)
 
                     ' Created first so that a field not yet in the file can still be written.
@@ -337,7 +331,6 @@ Public Class txtDBSuperClass_Flat
                     ' ReloadList runs.
                     db.UpdateParameter(ParamName, Value)
 
-                    dir = Nothing
                     ListInterface.SelectedIndex = idx
                 Else
                     MsgBox("Выберите строку.")
@@ -353,7 +346,6 @@ Public Class txtDBSuperClass_Flat
         ' which re-reads the files and sorts on them.
         For t = 0 To List.Count - 1
             Dim uId As String = List(t)(0)
-            Dim uName As String = List(t)(1)
             Dim uOrd As String = List(t)(3)
 
             Dim uFileName As String = GetFileName(uId)
